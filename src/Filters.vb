@@ -95,9 +95,9 @@ Public Class Filters
                 Marshal.WriteByte(ptr, 2, CByte(pixel))
 
                 ' Advance one pixel. The row padding is skipped after the inner loop.
-                ptr = New IntPtr(ptr.ToInt32() + 3)
+                ptr = New IntPtr(ptr.ToInt64() + 3)
             Next
-            ptr = New IntPtr(ptr.ToInt32() + nOffset)
+            ptr = New IntPtr(ptr.ToInt64() + nOffset)
         Next
 
 
@@ -145,9 +145,9 @@ Public Class Filters
                 If pixel > 255 Then pixel = 255
                 If pixel < 0 Then pixel = 0
                 Marshal.WriteByte(ptr, 0, CByte(pixel))
-                ptr = New IntPtr(ptr.ToInt32() + 1)
+                ptr = New IntPtr(ptr.ToInt64() + 1)
             Next
-            ptr = New IntPtr(ptr.ToInt32() + nOffset)
+            ptr = New IntPtr(ptr.ToInt64() + nOffset)
         Next
         '---unlock the bits
         b.UnlockBits(bmData)
@@ -178,9 +178,9 @@ Public Class Filters
             ' Inverting is the same for every channel, so bytes are walked one at a time.
             For x = 0 To (b.Width * 3) - 1
                 Marshal.WriteByte(ptr, 0, CByte(255 - Marshal.ReadByte(ptr, 0)))
-                ptr = New IntPtr(ptr.ToInt32() + 1)
+                ptr = New IntPtr(ptr.ToInt64() + 1)
             Next
-            ptr = New IntPtr(ptr.ToInt32() + nOffset)
+            ptr = New IntPtr(ptr.ToInt64() + nOffset)
         Next
 
         ' Unlock image and return.
@@ -222,9 +222,9 @@ Public Class Filters
                 Marshal.WriteByte(ptr, 0, Gray)
                 Marshal.WriteByte(ptr, 1, Gray)
                 Marshal.WriteByte(ptr, 2, Gray)
-                ptr = New IntPtr(ptr.ToInt32() + 3)
+                ptr = New IntPtr(ptr.ToInt64() + 3)
             Next
-            ptr = New IntPtr(ptr.ToInt32() + nOffset)
+            ptr = New IntPtr(ptr.ToInt64() + nOffset)
         Next
 
         ' Unlock image and return.
@@ -276,9 +276,9 @@ Public Class Filters
                 Marshal.WriteByte(ptr, 0, CByte(Blue))
                 Marshal.WriteByte(ptr, 1, CByte(Green))
                 Marshal.WriteByte(ptr, 2, CByte(Red))
-                ptr = New IntPtr(ptr.ToInt32() + 3)
+                ptr = New IntPtr(ptr.ToInt64() + 3)
             Next
-            ptr = New IntPtr(ptr.ToInt32() + nOffset)
+            ptr = New IntPtr(ptr.ToInt64() + nOffset)
         Next
 
         ' Unlock image.
@@ -340,9 +340,9 @@ Public Class Filters
                 Marshal.WriteByte(ptr, 0, blueGamma(Marshal.ReadByte(ptr, 0)))
                 Marshal.WriteByte(ptr, 1, greenGamma(Marshal.ReadByte(ptr, 1)))
                 Marshal.WriteByte(ptr, 2, redGamma(Marshal.ReadByte(ptr, 2)))
-                ptr = New IntPtr(ptr.ToInt32() + 3)
+                ptr = New IntPtr(ptr.ToInt64() + 3)
             Next
-            ptr = New IntPtr(ptr.ToInt32() + nOffset)
+            ptr = New IntPtr(ptr.ToInt64() + nOffset)
         Next
 
         ' Unlock image
