@@ -304,7 +304,7 @@ Public Class frmMain
             UpdateUndo()
             Dim bmp As Bitmap = picMain.Image
             Filters.AdjustColors(bmp, frmAdjustColors.nRed, _
-                frmAdjustColors.nGreen, frmAdjustColors.nBlue)
+                frmAdjustColors.nBlue, frmAdjustColors.nGreen)
             picMain.Refresh()
             Cursor.Current = Cursors.Arrow
         End If
