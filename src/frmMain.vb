@@ -280,8 +280,8 @@ Public Class frmMain
         Dim frm As New frmBrightnessContrast
         frm.Text = "Contrast"
         frm.lblText.Text = "Use the slider to adjust the desired " + frm.Text + " level."
-        frm.tb.Minimum = -255
-        frm.tb.Maximum = 255
+        frm.tb.Minimum = -100
+        frm.tb.Maximum = 100
         result = frm.ShowDialog(Me)
         If result = DialogResult.OK Then
             Cursor.Current = Cursors.WaitCursor
