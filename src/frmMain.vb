@@ -177,7 +177,6 @@ Public Class frmMain
 
     Private Sub dlgOpen_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles dlgOpen.FileOk
         LoadImage(dlgOpen.FileName)
-        sSaveFileName = dlgOpen.FileName
 
     End Sub
 
