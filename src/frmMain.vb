@@ -92,13 +92,12 @@ Public Class frmMain
 
         Dim formatImage As System.Drawing.Imaging.ImageFormat
         formatImage = Imaging.ImageFormat.Jpeg 'Defaults to a jpeg
-        ' Matching is case-sensitive and checks only the tail, so "photo.PNG" falls through to the
-        ' JPEG default.
-        If sSaveFileName.EndsWith("png") Then formatImage = Imaging.ImageFormat.Png
-        If sSaveFileName.EndsWith("jpg") Then formatImage = Imaging.ImageFormat.Jpeg
-        If sSaveFileName.EndsWith("bmp") Then formatImage = Imaging.ImageFormat.Bmp
-        If sSaveFileName.EndsWith("gif") Then formatImage = Imaging.ImageFormat.Gif
-        If sSaveFileName.EndsWith("tga") Then formatImage = Imaging.ImageFormat.Tiff
+        ' Matching ignores case and checks only the tail, so "photo.PNG" is saved as PNG.
+        If sSaveFileName.ToLower.EndsWith("png") Then formatImage = Imaging.ImageFormat.Png
+        If sSaveFileName.ToLower.EndsWith("jpg") Then formatImage = Imaging.ImageFormat.Jpeg
+        If sSaveFileName.ToLower.EndsWith("bmp") Then formatImage = Imaging.ImageFormat.Bmp
+        If sSaveFileName.ToLower.EndsWith("gif") Then formatImage = Imaging.ImageFormat.Gif
+        If sSaveFileName.ToLower.EndsWith("tga") Then formatImage = Imaging.ImageFormat.Tiff
         ' tga is not supported for now.
 
         Try
