@@ -1,12 +1,6 @@
 ''' <summary>The Filters menu, run on a dropped picture, and the rules of the Filters class.</summary>
 Public Class FilterTests
 
-    Private Shared Sub AssertPixels(ByVal frm As frmMain, ByVal ParamArray expected() As Color)
-        For x As Integer = 0 To expected.Length - 1
-            Assert.Equal(expected(x).ToArgb(), Pixel(frm, x).ToArgb())
-        Next
-    End Sub
-
     <Fact>
     Public Sub InvertFlipsEveryChannel()
         Using frm As frmMain = Dropped(PictureFile("invert.png", Color.FromArgb(10, 20, 30)))

@@ -21,7 +21,7 @@ Public Class MainFormTests
     Public Sub DroppedFileIsLoaded()
         Dim sPath As String = PictureFile("drop.png", Color.Red, Color.Blue)
         Using frm As frmMain = Dropped(sPath)
-            Assert.Equal(Color.Red.ToArgb(), Pixel(frm, 0).ToArgb())
+            AssertPixels(frm, Color.Red)
             Assert.Equal("Image Converter Plus: " + sPath, frm.Text)
             Assert.True(frm.mnuEditCopy.Enabled)
         End Using
@@ -97,9 +97,9 @@ Public Class MainFormTests
         Using frm As frmMain = Dropped(PictureFile("undo.png", Color.FromArgb(10, 20, 30)))
             frm.mnuFiltersInvert.PerformClick()
             frm.mnuEditUndo.PerformClick()
-            Assert.Equal(Color.FromArgb(10, 20, 30).ToArgb(), Pixel(frm, 0).ToArgb())
+            AssertPixels(frm, Color.FromArgb(10, 20, 30))
             frm.mnuEditUndo.PerformClick()
-            Assert.Equal(Color.FromArgb(245, 235, 225).ToArgb(), Pixel(frm, 0).ToArgb())
+            AssertPixels(frm, Color.FromArgb(245, 235, 225))
         End Using
     End Sub
 

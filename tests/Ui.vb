@@ -100,7 +100,10 @@ Friend Module Ui
         Return frm
     End Function
 
-    Function Pixel(ByVal frm As frmMain, ByVal x As Integer) As Color
-        Return CType(frm.picMain.Image, Bitmap).GetPixel(x, 0)
-    End Function
+    ''' <summary>Checks the shown picture's first row against these colours.</summary>
+    Sub AssertPixels(ByVal frm As frmMain, ByVal ParamArray expected() As Color)
+        For x As Integer = 0 To expected.Length - 1
+            Assert.Equal(expected(x).ToArgb(), CType(frm.picMain.Image, Bitmap).GetPixel(x, 0).ToArgb())
+        Next
+    End Sub
 End Module
