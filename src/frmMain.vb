@@ -173,8 +173,11 @@ Public Class frmMain
         mnuImageSave_Click(Nothing, Nothing)
 
     End Sub
+        Dim sOldName As String = sSaveFileName
 
     Private Sub dlgOpen_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles dlgOpen.FileOk
+        ' Save names the file in the title only once it is written; else the old name stays.
+        If Me.Text <> "Image Converter Plus: " + sSaveFileName Then sSaveFileName = sOldName
         LoadImage(dlgOpen.FileName)
 
     End Sub
@@ -213,13 +216,14 @@ Public Class frmMain
               MsgBox("Would you like to save before exiting ?", _
               MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel, "Save")
             If result = MsgBoxResult.Yes Then
-                ' With no name, this opens the Save As dialog. Closing then continues whether or
-                ' not the user saves.
+                ' With no name, this opens the Save As dialog. Closing continues only if the
+                ' picture then has a file.
                 mnuImageSave_Click(Nothing, Nothing)
             End If
             If result = MsgBoxResult.Cancel Then
                 e.Cancel = True
             End If
+                If sSaveFileName = "" Then e.Cancel = True
             ' End stops the process at once, without further form events.
             If result = MsgBoxResult.No Then
                 End

@@ -114,6 +114,13 @@ Public Class MainFormTests
         Assert.Equal("Would you like to save before exiting ?", texts.Single())
         Assert.False(frm.IsDisposed)
 
+        ' A Save As that is cancelled or fails keeps the window, and the next close asks again.
+        Answering(AddressOf frm.Close, Press("Yes"), Press("Cancel"))
+        Assert.False(frm.IsDisposed)
+        texts = Answering(AddressOf frm.Close, Press("Yes"), Pick(frm.dlgSave, "/proc/unsaved.png"), Press("OK"))
+        Assert.Equal(3, texts.Count)
+        Assert.False(frm.IsDisposed)
+
         Answering(AddressOf frm.Close, Press("Yes"), Pick(frm.dlgSave, sPath))
         Assert.True(File.Exists(sPath))
         Assert.True(frm.IsDisposed)
