@@ -277,6 +277,7 @@ Public Class frmMain
 
     Private Sub mnuFiltersContrast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFiltersContrast.Click
         On Error Resume Next
+        frm.Dispose()
         Dim result As DialogResult
         If Not HasImage() Then Return
         Dim frm As New frmBrightnessContrast
@@ -297,6 +298,7 @@ Public Class frmMain
 
     Private Sub mnuFiltersAdjustColors_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFiltersAdjustColors.Click
         On Error Resume Next
+        frm.Dispose()
         Dim result As DialogResult
         If Not HasImage() Then Return
         Dim dlg As New frmAdjustColors
