@@ -24,6 +24,7 @@ Public Class frmMain
     ''' </summary>
     Private Sub LoadImage(ByVal sFileName As String)
         Dim bmp As Bitmap
+        Dim imgOld As Image = picMain.Image
         Try
             ' Image.FromFile keeps the file locked while the image lives. Copying into a new
             ' Bitmap and disposing the original frees the file, so Save can later overwrite the
@@ -36,6 +37,7 @@ Public Class frmMain
             MsgBox("Invalid Image File", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Error")
             Return
         End Try
+        If Not imgOld Is Nothing Then imgOld.Dispose()
         ' Only reached after a successful load. Sizing the scroll area to the picture lets the
         ' form scroll over all of it.
         AutoScrollMinSize = New Size(picMain.Image.Width, picMain.Image.Height)
@@ -120,6 +122,7 @@ Public Class frmMain
         Dim objectClip As IDataObject
         objectClip = Clipboard.GetDataObject
         Dim bmp As Bitmap = objectClip.GetData(DataFormats.Bitmap)
+        Dim imgOld As Image = picMain.Image
 
 
         If bmp Is Nothing Then
@@ -139,6 +142,7 @@ Public Class frmMain
                 MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Error")
             Return
         End Try
+        If Not imgOld Is Nothing Then imgOld.Dispose()
 
         AutoScrollMinSize = New Size(picMain.Image.Width, picMain.Image.Height)
 
@@ -169,15 +173,15 @@ Public Class frmMain
 
 
     Private Sub dlgSave_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles dlgSave.FileOk
+        Dim sOldName As String = sSaveFileName
         sSaveFileName = dlgSave.FileName
         mnuImageSave_Click(Nothing, Nothing)
-
-    End Sub
-        Dim sOldName As String = sSaveFileName
-
-    Private Sub dlgOpen_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles dlgOpen.FileOk
         ' Save names the file in the title only once it is written; else the old name stays.
         If Me.Text <> "Image Converter Plus: " + sSaveFileName Then sSaveFileName = sOldName
+
+    End Sub
+
+    Private Sub dlgOpen_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles dlgOpen.FileOk
         LoadImage(dlgOpen.FileName)
 
     End Sub
@@ -219,11 +223,11 @@ Public Class frmMain
                 ' With no name, this opens the Save As dialog. Closing continues only if the
                 ' picture then has a file.
                 mnuImageSave_Click(Nothing, Nothing)
+                If sSaveFileName = "" Then e.Cancel = True
             End If
             If result = MsgBoxResult.Cancel Then
                 e.Cancel = True
             End If
-                If sSaveFileName = "" Then e.Cancel = True
             ' End stops the process at once, without further form events.
             If result = MsgBoxResult.No Then
                 End
@@ -273,11 +277,11 @@ Public Class frmMain
             picMain.Refresh()
             Cursor.Current = Cursors.Arrow
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub mnuFiltersContrast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFiltersContrast.Click
         On Error Resume Next
-        frm.Dispose()
         Dim result As DialogResult
         If Not HasImage() Then Return
         Dim frm As New frmBrightnessContrast
@@ -294,11 +298,11 @@ Public Class frmMain
             picMain.Refresh()
             Cursor.Current = Cursors.Arrow
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub mnuFiltersAdjustColors_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFiltersAdjustColors.Click
         On Error Resume Next
-        frm.Dispose()
         Dim result As DialogResult
         If Not HasImage() Then Return
         Dim dlg As New frmAdjustColors
