@@ -73,7 +73,7 @@ Public Class frmAdjustColors
     ''' <summary>
     ''' Setting Value does not raise Scroll, so the labels are written here from the stored fields.
     ''' </summary>
-    Private Sub frmAdjustGamma_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAdjustColors_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblRed.Text = "Red: " & CStr(nRed)
         lblGreen.Text = "Green: " & CStr(nGreen)
         lblBlue.Text = "Blue: " & CStr(nBlue)
