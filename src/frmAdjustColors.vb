@@ -19,13 +19,11 @@ Public Class frmAdjustColors
     'Adjust Colors Events
     '///////////////////////////////////////////////////////////////////////
     Private Sub tbRed_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbRed.Scroll
-        Dim Check As Boolean
-        Check = True
         nRed = tbRed.Value
         lblRed.Text = "Red: " & CStr(nRed)
         ' When linked, the other sliders take this value. Their handlers are called with a Nothing
         ' sender so they update their label and field but do not link back, which would recurse.
-        If chkLink.Checked = Check Then
+        If chkLink.Checked Then
             If sender Is Nothing Then
                 Return
             End If
@@ -39,11 +37,9 @@ Public Class frmAdjustColors
     End Sub
 
     Private Sub tbGreen_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbGreen.Scroll
-        Dim Check As Boolean
-        Check = True
         nGreen = tbGreen.Value
         lblGreen.Text = "Green: " & CStr(nGreen)
-        If chkLink.Checked = Check Then
+        If chkLink.Checked Then
             If sender Is Nothing Then
                 Return
             End If
@@ -55,11 +51,9 @@ Public Class frmAdjustColors
     End Sub
 
     Private Sub tbBlue_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbBlue.Scroll
-        Dim Check As Boolean
-        Check = True
         nBlue = tbBlue.Value
         lblBlue.Text = "Blue: " & CStr(nBlue)
-        If chkLink.Checked = Check Then
+        If chkLink.Checked Then
             If sender Is Nothing Then
                 Return
             End If

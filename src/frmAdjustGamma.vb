@@ -8,10 +8,9 @@ Public Class frmAdjustGamma
     Private Shared bLink As Boolean
 
     Private Sub tbRed_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbRed.Scroll
-        Const bCheck As Boolean = True 'for review and clarity
         nRed = tbRed.Value * 0.2
         lblRed.Text = "Red: " & nRed
-        If chkLink.Checked = bCheck Then
+        If chkLink.Checked Then
             ' Setting Value from code does not raise Scroll, so linked sliders are updated by
             ' calling their handlers with Nothing, which stops them linking back here.
             If sender Is Nothing Then Exit Sub 'sender is null when being 'manually' called
@@ -22,10 +21,9 @@ Public Class frmAdjustGamma
         End If
     End Sub
     Private Sub tbGreen_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbGreen.Scroll
-        Const bCheck As Boolean = True 'for review and clarity
         nGreen = tbGreen.Value * 0.2
         lblGreen.Text = "Green: " & nGreen
-        If chkLink.Checked = bCheck Then
+        If chkLink.Checked Then
             If sender Is Nothing Then Exit Sub 'sender is null when being 'manually' called
             tbRed.Value = tbGreen.Value
             tbBlue.Value = tbGreen.Value
@@ -34,10 +32,9 @@ Public Class frmAdjustGamma
         End If
     End Sub
     Private Sub tbBlue_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbBlue.Scroll
-        Const bCheck As Boolean = True 'for review and clarity
         nBlue = tbBlue.Value * 0.2
         lblBlue.Text = "Blue: " & nBlue
-        If chkLink.Checked = bCheck Then
+        If chkLink.Checked Then
             If sender Is Nothing Then Exit Sub 'sender is null when being 'manually' called
             tbRed.Value = tbBlue.Value
             tbGreen.Value = tbBlue.Value
