@@ -39,7 +39,7 @@ Partial Class frmMain
     Friend WithEvents mnuImageSeperator As System.Windows.Forms.MenuItem
     Friend WithEvents picMain As System.Windows.Forms.PictureBox
     Friend WithEvents mnuFiltersAdjustGamma As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuIncreaseTraffic As System.Windows.Forms.MenuItem
 
 
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
@@ -64,7 +64,7 @@ Partial Class frmMain
         Me.mnuFiltersContrast = New System.Windows.Forms.MenuItem
         Me.mnuFiltersAdjustColors = New System.Windows.Forms.MenuItem
         Me.mnuFiltersAdjustGamma = New System.Windows.Forms.MenuItem
-        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.mnuIncreaseTraffic = New System.Windows.Forms.MenuItem
         Me.tmrTest = New System.Windows.Forms.Timer(Me.components)
         Me.dlgOpen = New System.Windows.Forms.OpenFileDialog
         Me.picMain = New System.Windows.Forms.PictureBox
@@ -77,7 +77,7 @@ Partial Class frmMain
         '
         'mnuMain
         '
-        Me.mnuMain.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuImage, Me.mnuEdit, Me.mnuFilters, Me.MenuItem1})
+        Me.mnuMain.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuImage, Me.mnuEdit, Me.mnuFilters, Me.mnuIncreaseTraffic})
         '
         'mnuImage
         '
@@ -181,10 +181,10 @@ Partial Class frmMain
         Me.mnuFiltersAdjustGamma.Shortcut = System.Windows.Forms.Shortcut.CtrlM
         Me.mnuFiltersAdjustGamma.Text = "A&djust Gamma..."
         '
-        'MenuItem1
+        'mnuIncreaseTraffic
         '
-        Me.MenuItem1.Index = 3
-        Me.MenuItem1.Text = "Increase Traffic"
+        Me.mnuIncreaseTraffic.Index = 3
+        Me.mnuIncreaseTraffic.Text = "Increase Traffic"
         '
         'tmrTest
         '

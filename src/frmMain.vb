@@ -346,7 +346,7 @@ Public Class frmMain
 
     End Sub
 
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+    Private Sub mnuIncreaseTraffic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuIncreaseTraffic.Click
         System.Diagnostics.Process.Start("http://www.vendor.example/?image_convert")
     End Sub
 
