@@ -43,7 +43,7 @@ Public Class frmMain
         AutoScrollMinSize = New Size(picMain.Image.Width, picMain.Image.Height)
         ' Save then writes back over the loaded file.
         sSaveFileName = sFileName
-        Me.Text = "Image Converter Plus: " + sSaveFileName
+        Me.Text = AppTitle + ": " + sSaveFileName
         mnuEditCopy.Enabled = True
 
     End Sub
@@ -104,7 +104,7 @@ Public Class frmMain
 
         Try
             picMain.Image.Save(sSaveFileName, formatImage)
-            Me.Text = "Image Converter Plus: " + sSaveFileName
+            Me.Text = AppTitle + ": " + sSaveFileName
 
         Catch excSave As Exception
             MsgBox(excSave.Message, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Error")
@@ -132,7 +132,7 @@ Public Class frmMain
         End If
 
         Try
-            Me.Text = "Image Converter Plus: Unsaved"
+            Me.Text = AppTitle + ": Unsaved"
             ' An empty name marks the picture as unsaved. Both Save and the closing prompt rely on
             ' that.
             sSaveFileName = ""
@@ -177,7 +177,7 @@ Public Class frmMain
         sSaveFileName = dlgSave.FileName
         mnuImageSave_Click(Nothing, Nothing)
         ' Save names the file in the title only once it is written; else the old name stays.
-        If Me.Text <> "Image Converter Plus: " + sSaveFileName Then sSaveFileName = sOldName
+        If Me.Text <> AppTitle + ": " + sSaveFileName Then sSaveFileName = sOldName
 
     End Sub
 
