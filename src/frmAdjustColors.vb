@@ -20,7 +20,7 @@ Public Class frmAdjustColors
     '///////////////////////////////////////////////////////////////////////
     Private Sub tbRed_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbRed.Scroll
         nRed = tbRed.Value
-        lblRed.Text = "Red: " & CStr(nRed)
+        lblRed.Text = "Red: " & nRed
         ' When linked, the other sliders take this value. Their handlers are called with a Nothing
         ' sender so they update their label and field but do not link back, which would recurse.
         If chkLink.Checked Then
@@ -38,7 +38,7 @@ Public Class frmAdjustColors
 
     Private Sub tbGreen_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbGreen.Scroll
         nGreen = tbGreen.Value
-        lblGreen.Text = "Green: " & CStr(nGreen)
+        lblGreen.Text = "Green: " & nGreen
         If chkLink.Checked Then
             If sender Is Nothing Then
                 Return
@@ -52,7 +52,7 @@ Public Class frmAdjustColors
 
     Private Sub tbBlue_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbBlue.Scroll
         nBlue = tbBlue.Value
-        lblBlue.Text = "Blue: " & CStr(nBlue)
+        lblBlue.Text = "Blue: " & nBlue
         If chkLink.Checked Then
             If sender Is Nothing Then
                 Return
@@ -68,9 +68,9 @@ Public Class frmAdjustColors
     ''' Setting Value does not raise Scroll, so the labels are written here from the stored fields.
     ''' </summary>
     Private Sub frmAdjustColors_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        lblRed.Text = "Red: " & CStr(nRed)
-        lblGreen.Text = "Green: " & CStr(nGreen)
-        lblBlue.Text = "Blue: " & CStr(nBlue)
+        lblRed.Text = "Red: " & nRed
+        lblGreen.Text = "Green: " & nGreen
+        lblBlue.Text = "Blue: " & nBlue
         tbRed.Value = nRed
         tbGreen.Value = nGreen
         tbBlue.Value = nBlue
